@@ -86,8 +86,8 @@ Public Class Class_SolretorGlobais
         objRegistry.Consulta("ERPExercicio", Exercicio)
         objRegistry.Consulta("ERPSistema", Sistema)
 
-        objRegistry.Consulta("SqlUser", usersql)
-        objRegistry.Consulta("SqlPass", Pass)
+        objRegistry.Consulta("SQLUser", usersql)
+        objRegistry.Consulta("SQLPass", Pass)
         objRegistry.Consulta("ScrCdgRegCodipor", CodRegCodipor) 'de 4 dígitos
         objRegistry.Consulta("ScrCdgPaisEAN", CodPaisEAN) 'de 3 dígitos
 

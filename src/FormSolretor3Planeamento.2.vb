@@ -24,7 +24,7 @@ Partial Public Class FormSolretor3Planeamento
     Private Sub ResizeGraf(ByRef tlp As TableLayoutPanel, ByRef lblUp As Label,
                            ByRef lblDown As Label, ByRef lblPercentagem As Label, ByRef lblOld As Label,
                            percentagem As Integer, qtdPecasHora As Integer, qtdPecasPrevista As Integer,
-                           estadoSetup As Boolean, turno As String)
+                           estadoSetup As Boolean, Optional turno As String = "")
 
         Dim ESTADO = lbl1Estado.Text
 

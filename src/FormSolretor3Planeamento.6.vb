@@ -13,6 +13,7 @@ Partial Public Class FormSolretor3Planeamento
             Dim response As HttpWebResponse = request.GetResponse()
             Dim sr As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
             Dim newestversion As String = sr.ReadToEnd()
+            sr.Close()
             Dim currentversion As String = Application.ProductVersion
 
             If Not newestversion.Contains(currentversion) Then

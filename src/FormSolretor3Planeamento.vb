@@ -3,7 +3,6 @@ Imports System.ComponentModel
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Repository
 Imports System.Deployment.Application
-Imports System.Threading
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FormSolretor3Planeamento
