@@ -16,6 +16,7 @@ Public Class ScreenFixture
     Private ReadOnly server As New TdsServer
 
     Public Sub New()
+        If Not File.Exists(Path.Combine(Root, "stubs", "bin", "shutdown")) Then Throw New FileNotFoundException("The shutdown stand-in is missing: no test may reach the machine's own.")
         Environment.SetEnvironmentVariable("PATH", Path.Combine(Root, "stubs", "bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
         Port = server.Start(0, Path.Combine(Root, "db", "schema.sql"))
     End Sub
