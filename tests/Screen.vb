@@ -41,7 +41,7 @@ Public MustInherit Class ScreenTest
     Implements IDisposable
 
     ''' <summary>Now to the second, as the stand-in keeps dates.</summary>
-    Protected ReadOnly Agora As Date = Date.Now.AddTicks(-(Date.Now.Ticks Mod TimeSpan.TicksPerSecond))
+    Protected ReadOnly Agora As Date = CDate(Date.Now.ToString("yyyy-MM-dd HH:mm:ss"))
     Protected Form As Global.ECRAPRODUCAO.FormSolretor3Planeamento
 
     Public Sub New()
