@@ -92,8 +92,14 @@ Partial Public Class FormSolretor3Planeamento
             lblUp.ForeColor = Color.Black
             lblPercentagem.ForeColor = Color.White
             lblDown.ForeColor = Color.White
-            lblPercentagem.Text = (qtdPecasHora - qtdPecasPrevista)
-            lblDown.Text = qtdPecasHora
+            If estadoSetup = True Then
+                lblUp.Text = ""
+                lblPercentagem.Text = ""
+                lblDown.Text = ""
+            Else
+                lblPercentagem.Text = (qtdPecasHora - qtdPecasPrevista)
+                lblDown.Text = qtdPecasHora
+            End If
         Else 'Fica verde e preto
             ' Example: 70 gives a top row of 30 and a coloured bottom row of 70.
             tlp.RowStyles(0).Height = 100 - percentagem
@@ -177,6 +183,8 @@ Partial Public Class FormSolretor3Planeamento
 
         Dim maq As New FormSolretor3MaquinasEstampagem
         maq.ShowDialog()
+        ' Only the picked code and name are read below, and they outlive the dialog.
+        maq.Dispose()
         ' Any failure after the dialog closes is swallowed, leaving the label and registry as they
         ' were at that point.
         Try

@@ -92,8 +92,8 @@ Partial Public Class FormSolretor3Planeamento
                 End Try
             Next
             'Faz os Tamanhos e Qtd por tamanho
-            flpTamanhos.Controls.Clear()
-            flpQtdTamanhos.Controls.Clear()
+            LimpaTamanhos(flpTamanhos)
+            LimpaTamanhos(flpQtdTamanhos)
             For Each tt As tamanhos_desenho In tam_qtd_list
                 Dim pbc As New ProgressBarControl
                 pbc.Properties.ShowTitle = True
@@ -135,5 +135,17 @@ Partial Public Class FormSolretor3Planeamento
 
     Private Sub pbc_CustomDisplayText(ByVal sender As ProgressBarControl, ByVal e As CustomDisplayTextEventArgs)
         e.DisplayText = sender.Tag
+    End Sub
+
+    ''' <summary>
+    ''' Empties a panel of size bars or quantity labels. Controls.Clear would only detach them, so
+    ''' each one is disposed, and with it the font it was given.
+    ''' </summary>
+    Private Sub LimpaTamanhos(flp As FlowLayoutPanel)
+        For Each ctl As Control In flp.Controls.Cast(Of Control).ToList()
+            Dim fonte As Font = ctl.Font
+            ctl.Dispose()
+            fonte.Dispose()
+        Next
     End Sub
 End Class

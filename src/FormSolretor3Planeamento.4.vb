@@ -257,15 +257,16 @@ Partial Public Class FormSolretor3Planeamento
                 End If
 
             End If
-            ' Example: 450 pieces in 90 minutes gives 450 / 90 * 60 = 300 per hour. The floor of 1
+            ' Example: 450 pieces in 90 minutes gives 450 / 90 * 60 = 300 per hour. With no
+            ' production minutes yet (in setup, or just started) the rate is 0. The floor of 1
             ' keeps the remaining-time division below from dividing by zero.
-            qtdPecasHora = CInt(lblQtdProduzida.Text) / tempoProducaoMinutosProd * 60
+            qtdPecasHora = If(tempoProducaoMinutosProd = 0, 0, CInt(lblQtdProduzida.Text) / tempoProducaoMinutosProd * 60)
             If qtdPecasHora = 0 Then
                 qtdPecasHora = 1
             End If
             ' This projects the whole order at the actual rate. Example: 90 / 450 * 1200 = 240
-            ' minutes.
-            Dim tempoProducaoMinutosTotal As Integer = tempoProducaoMinutosProd / CInt(lblQtdProduzida.Text) * CInt(lblQtdTotal.Text)
+            ' minutes. Before the first piece there is no actual rate, so the planned time stands.
+            Dim tempoProducaoMinutosTotal As Integer = If(CInt(lblQtdProduzida.Text) = 0, tempoSetupPrevistoProducao, tempoProducaoMinutosProd / CInt(lblQtdProduzida.Text) * CInt(lblQtdTotal.Text))
             Dim desvioProducaoProducao As Integer = tempoProducaoMinutosTotal - tempoSetupPrevistoProducao
             Dim tempoProducaoMinutosDtosTotal As Integer = tempoProducaoMinutos + tempoProducaoMinutosProd
             ' Example: 600 missing at 300 per hour gives 120 minutes. The expected finish is then
@@ -441,8 +442,8 @@ Partial Public Class FormSolretor3Planeamento
         lbl1TempoTotal.Text = ""
         lbl1TempoDataTotal.Text = ""
         lbl1CodDesenho.Text = ""
-        flp1Tamanhos.Controls.Clear()
-        flp1QtdTamanhos.Controls.Clear()
+        LimpaTamanhos(flp1Tamanhos)
+        LimpaTamanhos(flp1QtdTamanhos)
         lbl1Peca.Text = ""
         pic1Crianca.Visible = False
         pic1Info.Visible = False

@@ -420,7 +420,7 @@ Partial Public Class FormSolretor3Planeamento
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        If Not loaded Then Close()
+        If Not loaded Then Close() : Return
 
         Lbl_versao.Text = "<< V. " & Application.ProductVersion & "  >>"
 

@@ -14,6 +14,7 @@ Partial Public Class FormSolretor3Planeamento
             Dim sr As IO.StreamReader = New IO.StreamReader(response.GetResponseStream())
             Dim newestversion As String = sr.ReadToEnd()
             sr.Close()
+            response.Close()
             Dim currentversion As String = Application.ProductVersion
 
             If Not newestversion.Contains(currentversion) Then
@@ -53,7 +54,7 @@ Partial Public Class FormSolretor3Planeamento
         lbl1Prox1HoraInicio.BackColor = Color.FromArgb(32, 32, 32)
         lbl1Prox1DataInicio.BackColor = Color.FromArgb(32, 32, 32)
 
-        flp1Prox1Tamanhos.Controls.Clear()
+        LimpaTamanhos(flp1Prox1Tamanhos)
 
         'flp1Prox2Tamanhos
 
@@ -69,7 +70,7 @@ Partial Public Class FormSolretor3Planeamento
         lbl1Prox2HoraInicio.BackColor = Color.FromArgb(32, 32, 32)
         lbl1Prox2DataInicio.BackColor = Color.FromArgb(32, 32, 32)
 
-        flp1Prox2Tamanhos.Controls.Clear()
+        LimpaTamanhos(flp1Prox2Tamanhos)
 
 
         'flp1Prox3Tamanhos
@@ -86,7 +87,7 @@ Partial Public Class FormSolretor3Planeamento
         lbl1Prox3HoraInicio.BackColor = Color.FromArgb(32, 32, 32)
         lbl1Prox3DataInicio.BackColor = Color.FromArgb(32, 32, 32)
 
-        flp1Prox3Tamanhos.Controls.Clear()
+        LimpaTamanhos(flp1Prox3Tamanhos)
 
     End Sub
 
@@ -248,7 +249,7 @@ Partial Public Class FormSolretor3Planeamento
             Dim Lista3 As List(Of String) = New List(Of String)
             Lista3 = CarregaTamanhosDesenho(strCodDesenho(0))
 
-            flpTamanhos1.Controls.Clear()
+            LimpaTamanhos(flpTamanhos1)
 
             For Each tamanho As String In Lista3
                 Dim bar As New DevExpress.XtraEditors.ProgressBarControl
@@ -325,7 +326,7 @@ Partial Public Class FormSolretor3Planeamento
             Dim Lista3 As List(Of String) = New List(Of String)
             Lista3 = CarregaTamanhosDesenho(strCodDesenho(1))
 
-            flpTamanhos2.Controls.Clear()
+            LimpaTamanhos(flpTamanhos2)
 
             For Each tamanho As String In Lista3
                 Dim bar As New DevExpress.XtraEditors.ProgressBarControl
@@ -395,7 +396,7 @@ Partial Public Class FormSolretor3Planeamento
             Dim Lista3 As List(Of String) = New List(Of String)
             Lista3 = CarregaTamanhosDesenho(strCodDesenho(2))
 
-            flpTamanhos3.Controls.Clear()
+            LimpaTamanhos(flpTamanhos3)
 
             For Each tamanho As String In Lista3
                 Dim bar As New DevExpress.XtraEditors.ProgressBarControl

@@ -24,6 +24,7 @@ Public Class Obj_SolretorRegistry
             If Not regKey Is Nothing Then
                 'Registry key exists
                 Exists = True
+                regKey.Close()
             End If
         Finally
             My.Computer.Registry.CurrentUser.Close()
@@ -43,6 +44,7 @@ Public Class Obj_SolretorRegistry
         ' CreateSubKey opens the key when it already exists, so calling this again does not fail
         ' here. SetValue creates the v3.0 subkey itself when it is missing.
         regKey = My.Computer.Registry.CurrentUser.CreateSubKey("Software\CybeZo\Solretor3Eti")
+        regKey.Close()
 
         ' Gravar o SQLServer
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\CybeZo\Solretor3Eti\v3.0", "SQLServer", KeySqlServidor)

@@ -35,6 +35,8 @@ Public Class CurrentJobTests
     Public Sub PauseSetupAndNoJobEachShowTheirOwnState()
         Trabalho("11", Agora.AddMinutes(-100), Agora.AddMinutes(-60), Agora.AddMinutes(-5), 60)
         Trabalho("12", Agora.AddMinutes(-30), Nothing, Nothing, 45)
+        Sql("INSERT INTO View_PLN_ListaEstadoMaquina VALUES ('14', 502, 'D24002', 'OB-7002', @p0, @p1, NULL, 30, 100, NULL)", Agora.AddMinutes(-90), Agora.AddMinutes(-60))
+        Sql("INSERT INTO View_PLN_QuantidadesProduzidas VALUES ('D24002', '14', 0, 500, 0)")
         Abre("11")
         Assert.Equal("PAUSA", Form.lbl1Estado.Text)
         Assert.Equal("INICIO PAUSA (HH:MM)", Form.Label11.Text)
@@ -46,6 +48,13 @@ Public Class CurrentJobTests
         Assert.Equal("SETUP", Form.lbl1Estado.Text)
         Assert.Equal("INICIO SETUP (HH:MM)", Form.Label11.Text)
         Assert.Equal({"45", "30", "15"}, {Form.lbl1TempoSetupPrevisto.Text, Form.lbl1TempoSetup.Text, Form.lbl1DesvioSetup.Text})
+        Assert.Equal("0:00", Form.lbl1TempoProducao.Text)
+
+        ' An hour into production without a piece: no actual rate yet, so no deviation.
+        Form.lbl1Maquina.Tag = "14"
+        Chama(Form, "TimerMaquinas_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("PROD", Form.lbl1Estado.Text)
+        Assert.Equal({"1:00", "0:00"}, {Form.lbl1TempoProducao.Text, Form.lbl1TempoDesvio.Text})
 
         Form.lbl1Maquina.Tag = "13"
         Chama(Form, "TimerMaquinas_Tick", Nothing, EventArgs.Empty)

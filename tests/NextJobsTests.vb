@@ -31,6 +31,11 @@ Public Class NextJobsTests
         Dim barras = Form.flp1Prox1Tamanhos.Controls.Cast(Of ProgressBarControl).ToDictionary(Function(b) b.Text)
         Assert.Equal(Color.White, barras("S").BackColor)
         Assert.Equal(Color.Red, barras("M").BackColor)
+
+        ' The next refresh disposes the bars it replaces.
+        Chama(Form, "TimerProximos_Tick", Nothing, EventArgs.Empty)
+        Assert.All(barras.Values, Sub(b) Assert.True(b.IsDisposed))
+        Assert.Equal(2, Form.flp1Prox1Tamanhos.Controls.Count)
     End Sub
 
 End Class

@@ -38,6 +38,12 @@ Public Class SizesTests
         Assert.True(Form.pic1Crianca.Visible)
         Assert.False(Form.pic1Info.Visible)
         Assert.Equal("z:\2024\D24001.jpg", Form.pic1.ImageLocation)
+
+        ' Reloading the drawing disposes the bars and labels it replaces.
+        Dim antigos = Form.flp1Tamanhos.Controls.Cast(Of Control).Concat(Form.flp1QtdTamanhos.Controls.Cast(Of Control)).ToList()
+        Chama(Form, "CarregaDesenho", "D24001", Form.pic1Crianca, Form.pic1Info, Form.pic1, Form.lbl1Peca, Form.flp1Tamanhos, Form.flp1QtdTamanhos, 0)
+        Assert.All(antigos, Sub(c) Assert.True(c.IsDisposed))
+        Assert.Equal({4, 4}, {Form.flp1Tamanhos.Controls.Count, Form.flp1QtdTamanhos.Controls.Count})
     End Sub
 
 End Class
