@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.ComponentModel
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Repository
-Imports System.Deployment.Application
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FormSolretor3Planeamento

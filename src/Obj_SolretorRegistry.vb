@@ -1,7 +1,4 @@
-Imports DevExpress.Utils.Drawing.Helpers.NativeMethods
 Imports System.Windows.Forms
-Imports DevExpress.LookAndFeel
-Imports DevExpress.Utils
 Imports Microsoft.Win32
 
 
