@@ -8,7 +8,7 @@ Partial Public Class FormSolretor3Planeamento
         ' This is reset first so that an early exit leaves no estimate from the previous refresh.
         tsTempoPrevisto = New TimeSpan(0, 0, 0)
 
-        Dim Estado As Boolean = False
+        Dim emSetup As Boolean = False
         Dim estadoPausa As Boolean = False
         Dim NumObra As String = String.Empty
         Dim CodDesenho As String = String.Empty
@@ -75,11 +75,11 @@ Partial Public Class FormSolretor3Planeamento
             ' machine is taken to be in setup. Using Now as the start lets setup time run up to
             ' now and leaves the after-setup pause sum empty.
             Try
-                Estado = False
+                emSetup = False
                 inicioProducao = rs("inicioProd")
                 inicioReal = rs("inicioProd")
             Catch ex As Exception
-                Estado = True
+                emSetup = True
                 inicioProducao = Date.Now
                 inicioReal = Date.Now
             End Try
@@ -149,7 +149,7 @@ Partial Public Class FormSolretor3Planeamento
                 End Try
             End If
 
-            lblEstado.Text = If(estadoPausa, "PAUSA", If(Estado, "SETUP", "PROD"))
+            lblEstado.Text = If(estadoPausa, "PAUSA", If(emSetup, "SETUP", "PROD"))
 
             If estadoPausa Then
                 Dim strInicioPausa As String = inicioPausa.Hour.ToString("D2") & ":" & inicioPausa.Minute.ToString("D2")
@@ -157,7 +157,7 @@ Partial Public Class FormSolretor3Planeamento
                 lblInicioSetup.Text = strInicioPausa
                 lblDataInicioSetup.Text = inicioPausa.ToShortDateString
             Else
-                If Estado Then
+                If emSetup Then
                     Label11.Text = "INICIO SETUP (HH:MM)"
                     lblInicioSetup.Text = strInicioSetup
                     lblDataInicioSetup.Text = inicioSetup.ToShortDateString
@@ -205,21 +205,21 @@ Partial Public Class FormSolretor3Planeamento
 
             ' Example: setup at 08:00, production at 09:10 and 10 minutes of setup pauses gives 60
             ' minutes. The pauses are subtracted only when they do not exceed the elapsed time.
-            Dim tempoProducaoMinutos As Integer = DateDiff(DateInterval.Minute, inicioSetup, inicioProducao)
+            Dim tempoSetupMinutos As Integer = DateDiff(DateInterval.Minute, inicioSetup, inicioProducao)
             If totalMinutosPausa > 0 Then
-                If totalMinutosPausa > tempoProducaoMinutos Then
+                If totalMinutosPausa > tempoSetupMinutos Then
                 Else
-                    tempoProducaoMinutos = tempoProducaoMinutos - totalMinutosPausa
+                    tempoSetupMinutos = tempoSetupMinutos - totalMinutosPausa
                 End If
 
             End If
             ' A positive deviation means the setup took longer than planned. Example: 60 - 45 =
             ' 15, and the machine label turns red.
-            Dim desvioProducao As Integer = tempoProducaoMinutos - tempoSetupPrevisto
+            Dim desvioSetup As Integer = tempoSetupMinutos - tempoSetupPrevisto
             Try
                 lblTempoSetupPrevisto.Text = tempoSetupPrevisto
-                lblTempoSetup.Text = tempoProducaoMinutos
-                Dim desvio As New TimeSpan(0, desvioProducao, 0)
+                lblTempoSetup.Text = tempoSetupMinutos
+                Dim desvio As New TimeSpan(0, desvioSetup, 0)
                 ' The label shows only the size of the deviation; the machine colour carries its
                 ' sign.
                 Dim strDesvio As String = Math.Abs(desvio.TotalMinutes)
@@ -232,7 +232,7 @@ Partial Public Class FormSolretor3Planeamento
                 'Pausa
                 lblMaquina.BackColor = Color.Orange
             Else
-                If desvioProducao > 0 Then
+                If desvioSetup > 0 Then
                     'Vermelho
                     lblMaquina.BackColor = Color.Red
                 Else
@@ -242,7 +242,7 @@ Partial Public Class FormSolretor3Planeamento
             End If
 
             'Calcula Tempo de Producao
-            Dim tempoSetupPrevistoProducao As Integer = CInt(lblQtdTotal.Text) / qtdPecasHoraPrevisto * 60
+            Dim tempoProducaoPrevisto As Integer = CInt(lblQtdTotal.Text) / qtdPecasHoraPrevisto * 60
             Dim tempoProducaoMinutosProd As Integer = DateDiff(DateInterval.Minute, inicioReal, fimProducao)
             'Subtrair a pausa caso tenha
             If totalMinutosPausaDepoisSetup > 0 Then
@@ -266,38 +266,24 @@ Partial Public Class FormSolretor3Planeamento
             End If
             ' This projects the whole order at the actual rate. Example: 90 / 450 * 1200 = 240
             ' minutes. Before the first piece there is no actual rate, so the planned time stands.
-            Dim tempoProducaoMinutosTotal As Integer = If(CInt(lblQtdProduzida.Text) = 0, tempoSetupPrevistoProducao, tempoProducaoMinutosProd / CInt(lblQtdProduzida.Text) * CInt(lblQtdTotal.Text))
-            Dim desvioProducaoProducao As Integer = tempoProducaoMinutosTotal - tempoSetupPrevistoProducao
-            Dim tempoProducaoMinutosDtosTotal As Integer = tempoProducaoMinutos + tempoProducaoMinutosProd
+            Dim tempoProducaoMinutosTotal As Integer = If(CInt(lblQtdProduzida.Text) = 0, tempoProducaoPrevisto, tempoProducaoMinutosProd / CInt(lblQtdProduzida.Text) * CInt(lblQtdTotal.Text))
+            Dim desvioProducao As Integer = tempoProducaoMinutosTotal - tempoProducaoPrevisto
             ' Example: 600 missing at 300 per hour gives 120 minutes. The expected finish is then
             ' now plus 120 minutes.
             Dim qtdPorEstamparMinutos As Integer = CInt(lblQtdFalta.Text) / qtdPecasHora * 60
 
             Try
-                Dim tempoProducao As New TimeSpan(0, tempoSetupPrevistoProducao, 0)
                 ' The time is shown as H:MM with the sign dropped, so -75 minutes reads "1:15".
-                ' Only the two total strings prefix "-".
-                Dim strTempoSetupPrevistoProducao As String = Math.Abs(Fix(tempoProducao.TotalHours)) & ":" & Math.Abs(tempoProducao.Minutes).ToString("D2")
+                Dim tempoProducao As New TimeSpan(0, tempoProducaoMinutosProd, 0)
+                Dim strtempoProducaoMinutosProd As String = Math.Abs(Fix(tempoProducao.TotalHours)) & ":" & Math.Abs(tempoProducao.Minutes).ToString("D2")
 
-
-                Dim tempoProducaoProducao As New TimeSpan(0, tempoProducaoMinutosProd, 0)
-                Dim strtempoProducaoMinutosProd As String = Math.Abs(Fix(tempoProducaoProducao.TotalHours)) & ":" & Math.Abs(tempoProducaoProducao.Minutes).ToString("D2")
-
-                Dim tempoDesvioProducao As New TimeSpan(0, desvioProducaoProducao, 0)
+                Dim tempoDesvioProducao As New TimeSpan(0, desvioProducao, 0)
                 Dim strTempoDesvioProducao As String = Math.Abs(Fix(tempoDesvioProducao.TotalHours)) & ":" & Math.Abs(tempoDesvioProducao.Minutes).ToString("D2")
-
-                Dim tempoTotalProducao As New TimeSpan(0, tempoProducaoMinutosDtosTotal, 0)
-                Dim strTempoTotalProducao As String = If(tempoTotalProducao.TotalSeconds < 0, "-", "") & Math.Abs(Fix(tempoTotalProducao.TotalHours)) & ":" & Math.Abs(tempoTotalProducao.Minutes).ToString("D2")
-
-                Dim tempoTotalProducaoDesvio As New TimeSpan(0, tempoProducaoMinutosTotal, 0)
-                Dim strTempoTotalProducaoDesvio As String = If(tempoTotalProducaoDesvio.TotalSeconds < 0, "-", "") & Math.Abs(Fix(tempoTotalProducaoDesvio.TotalHours)) & ":" & Math.Abs(tempoTotalProducaoDesvio.Minutes).ToString("D2")
 
                 Dim tempoPorEstamparPrevisto As New TimeSpan(0, qtdPorEstamparMinutos, 0)
 
-                Dim strTempoTotalDatas As String = "-:-"
-                Dim strDatasTotalData As String = "-/-/-"
-                strTempoTotalDatas = DateTime.Now.AddMinutes(qtdPorEstamparMinutos).Hour & ":" & DateTime.Now.AddMinutes(qtdPorEstamparMinutos).Minute.ToString("D2")
-                strDatasTotalData = DateTime.Now.AddMinutes(qtdPorEstamparMinutos).ToShortDateString
+                Dim strTempoTotalDatas As String = DateTime.Now.AddMinutes(qtdPorEstamparMinutos).Hour & ":" & DateTime.Now.AddMinutes(qtdPorEstamparMinutos).Minute.ToString("D2")
+                Dim strDatasTotalData As String = DateTime.Now.AddMinutes(qtdPorEstamparMinutos).ToShortDateString
 
                 tsTempoPrevisto = tempoPorEstamparPrevisto
 
@@ -338,7 +324,7 @@ Partial Public Class FormSolretor3Planeamento
 
         Dim total As Integer = 5000
         Dim maquinaActual As String = String.Empty
-        Dim marTeMaisUma As Boolean = False
+        Dim temOutraMaquina As Boolean = False
         Dim prodOutraMaquinaTotal As Integer = 0
         Dim recOutraMaquinaTotal As Integer = 0
         Dim prodOutraMaquina As Integer = 0
@@ -379,7 +365,7 @@ Partial Public Class FormSolretor3Planeamento
                         Catch ex As Exception
                         End Try
                     Else
-                        marTeMaisUma = True
+                        temOutraMaquina = True
                         Try
                             prodOutraMaquina = rs("fltProduzida")
                             recOutraMaquina = rs("fltProduzidaREC")
@@ -398,7 +384,7 @@ Partial Public Class FormSolretor3Planeamento
             cmd = Nothing
             cn = Nothing
         End Try
-        If Not marTeMaisUma Then
+        If Not temOutraMaquina Then
             ' If() yields 0 or 1, and assigning that to the Boolean gives False or True. The
             ' caller's finish-time and next-jobs refresh therefore runs only when the produced or
             ' missing count differs from what the labels showed before this refresh.

@@ -271,11 +271,10 @@ Partial Public Class FormSolretor3Planeamento
 
             Dim pecasFalta As Integer = lbl1QtdFalta.Text
             ' The forecast is the pieces still to make over the hourly rate. For example, 100
-            ' pieces at 40 per hour gives 150 minutes, shown as 2:30. A rate of zero makes the
-            ' conversion throw, so tsTempoPrevisto keeps its last value.
+            ' pieces at 40 per hour gives 150 minutes. A rate of zero makes the conversion throw, so
+            ' tsTempoPrevisto keeps its last value.
             Dim minfalta As Integer = (pecasFalta / peçasHora) * 60
             Dim tsFalta As TimeSpan = New TimeSpan(0, minfalta, 0)
-            Dim TempoPrevisto As String = Math.Abs(Fix(tsFalta.TotalHours)) & ":" & Math.Abs(tsFalta.Minutes).ToString("D2")
             tsTempoPrevisto = tsFalta
         Catch ex As Exception
         End Try
@@ -308,12 +307,12 @@ Partial Public Class FormSolretor3Planeamento
 
         Dim AtualizarTempos As Boolean = True
         Dim codDesenho As String = lbl1CodDesenho.Text
-        Dim idArtigo As Integer = 0
-        Dim qtdTotal As Integer = 0
+        Dim qtdPecasHora As Integer = 0
+        Dim qtdPecasHoraPrevisto As Integer = 0
 
         Try
 
-            CarregaEstadoMaquina(lbl1Maquina, lbl1CodDesenho, lbl1Estado, lbl1NumObra, lbl1TempoSetupPrevisto, lbl1TempoSetup, lbl1DesvioSetup, lbl1InicioSetup, lbl1InicioDataSetup, lbl1TempoProducao, lbl1TempoDesvio, lbl1TempoTotal, lbl1TempoDataTotal, lbl1QtdProduzida, lbl1QtdFalta, lbl1QtdTotal, idArtigo, qtdTotal)
+            CarregaEstadoMaquina(lbl1Maquina, lbl1CodDesenho, lbl1Estado, lbl1NumObra, lbl1TempoSetupPrevisto, lbl1TempoSetup, lbl1DesvioSetup, lbl1InicioSetup, lbl1InicioDataSetup, lbl1TempoProducao, lbl1TempoDesvio, lbl1TempoTotal, lbl1TempoDataTotal, lbl1QtdProduzida, lbl1QtdFalta, lbl1QtdTotal, qtdPecasHora, qtdPecasHoraPrevisto)
 
 
             ' codDesenho is read before the state reload, so a different drawing code afterwards
@@ -339,11 +338,11 @@ Partial Public Class FormSolretor3Planeamento
             ' Carrega Imagem
             If countAtualizacao = 10 Then
                 ' Atualiza Imagem
-                CarregaDesenho(lbl1CodDesenho.Text, pic1Crianca, pic1Info, pic1, lbl1Peca, flp1Tamanhos, flp1QtdTamanhos, qtdTotal)
+                CarregaDesenho(lbl1CodDesenho.Text, pic1Crianca, pic1Info, pic1, lbl1Peca, flp1Tamanhos, flp1QtdTamanhos, qtdPecasHoraPrevisto)
             ElseIf AtualizarTempos Then
                 ' muda a imagem e reinicia o contador das imagens
                 ' Atualiza Imagem
-                CarregaDesenho(lbl1CodDesenho.Text, pic1Crianca, pic1Info, pic1, lbl1Peca, flp1Tamanhos, flp1QtdTamanhos, qtdTotal)
+                CarregaDesenho(lbl1CodDesenho.Text, pic1Crianca, pic1Info, pic1, lbl1Peca, flp1Tamanhos, flp1QtdTamanhos, qtdPecasHoraPrevisto)
 
                 ' The next three jobs are reloaded here only when the job changes. The form load
                 ' and a click on the machine label also reload them.
@@ -364,7 +363,7 @@ Partial Public Class FormSolretor3Planeamento
 
             ' On any failure the chart is zeroed and the drawing reloaded, so the screen does not
             ' keep stale figures.
-            CarregaDesenho(lbl1CodDesenho.Text, pic1Crianca, pic1Info, pic1, lbl1Peca, flp1Tamanhos, flp1QtdTamanhos, qtdTotal)
+            CarregaDesenho(lbl1CodDesenho.Text, pic1Crianca, pic1Info, pic1, lbl1Peca, flp1Tamanhos, flp1QtdTamanhos, qtdPecasHoraPrevisto)
 
         End Try
 
