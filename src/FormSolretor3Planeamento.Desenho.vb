@@ -12,23 +12,23 @@ Partial Public Class FormSolretor3Planeamento
         Dim eFamily As Boolean = False
         Dim Peca As String = String.Empty
 
-        Dim con6 As New SqlConnection(conecçao)
-        Dim cmd6 As New SqlCommand
-        Dim dr6 As SqlDataReader
+        Dim con As New SqlConnection(conecçao)
+        Dim cmd As New SqlCommand
+        Dim dr As SqlDataReader
 
         Try
-            con6.Open()
-            cmd6.Connection = con6
-            cmd6.CommandText = "SELECT BitCrianca, BitWarning, StrPeca, IntQtdPecasHora, strCodCaderno FROM View_PLN_ListaDesenhosPlaneamento WHERE StrCodDesenho = @desenho"
-            cmd6.Parameters.AddWithValue("@desenho", desenho)
-            dr6 = cmd6.ExecuteReader
+            con.Open()
+            cmd.Connection = con
+            cmd.CommandText = "SELECT BitCrianca, BitWarning, StrPeca, IntQtdPecasHora, strCodCaderno FROM View_PLN_ListaDesenhosPlaneamento WHERE StrCodDesenho = @desenho"
+            cmd.Parameters.AddWithValue("@desenho", desenho)
+            dr = cmd.ExecuteReader
             ' The Read result is not checked; with no matching row each field read below throws
             ' and falls back to its default.
-            dr6.Read()
+            dr.Read()
             lbl1NumObra.Visible = False
             'Desenho é para Crianca?
             Try
-                Select Case dr6("BitCrianca")
+                Select Case dr("BitCrianca")
                     Case 1 : eCrianca = True
                     Case 0 : eCrianca = False : Case Else : eCrianca = False
                 End Select
@@ -37,7 +37,7 @@ Partial Public Class FormSolretor3Planeamento
             End Try
             'É para ver info malha
             Try
-                Select Case dr6("BitWarning")
+                Select Case dr("BitWarning")
                     Case 1 : eMalha = True
                     Case 0 : eMalha = False : Case Else : eMalha = False
                 End Select
@@ -46,7 +46,7 @@ Partial Public Class FormSolretor3Planeamento
             End Try
             'deve ter indicação de Family?
             Try
-                Select Case dr6("strCodCaderno")
+                Select Case dr("strCodCaderno")
                     Case "H&M" : eFamily = True : lbl1NumObra.ForeColor = Color.Blue : lbl1NumObra.Visible = True
                     Case Else : eFamily = False : lbl1NumObra.ForeColor = Color.White : lbl1NumObra.Visible = True
                 End Select
@@ -54,16 +54,16 @@ Partial Public Class FormSolretor3Planeamento
                 eFamily = False
             End Try
             'Tipo de peça do desenho
-            Try : Peca = dr6("StrPeca") : Catch ex As Exception :
+            Try : Peca = dr("StrPeca") : Catch ex As Exception :
             End Try
             'qtd pecas previstas por hora
-            Try : pecasPrevistas = dr6("IntQtdPecasHora") : Catch ex As Exception :
+            Try : pecasPrevistas = dr("IntQtdPecasHora") : Catch ex As Exception :
             End Try
 
-            dr6.Close()
+            dr.Close()
         Catch ex As Exception
         Finally
-            con6.Close() : dr6 = Nothing : cmd6 = Nothing : con6 = Nothing
+            con.Close() : dr = Nothing : cmd = Nothing : con = Nothing
         End Try
 
         Try
@@ -74,11 +74,10 @@ Partial Public Class FormSolretor3Planeamento
             picInfo.Visible = eMalha
             lblPeca.Text = Peca
             'Tamanhos no desenho:
-            Dim _tamanhosNoDesenho As New List(Of String)
-            _tamanhosNoDesenho = CarregaTamanhosDesenho(desenho)
+            Dim tamanhosNoDesenho As List(Of String) = CarregaTamanhosDesenho(desenho)
             'lista de tamanhos com quantidades
             Dim tam_qtd_list As New List(Of tamanhos_desenho)
-            For Each tt As String In _tamanhosNoDesenho
+            For Each tt As String In tamanhosNoDesenho
                 Dim tq As New tamanhos_desenho
                 Try
                     tq.Tamanho = tt

@@ -204,8 +204,8 @@ Partial Public Class FormSolretor3Planeamento
                         End Try
 
 
-                        BitCrianca(aux) = CType((dr("BitCrianca") = 1), Boolean)
-                        BitWarning(aux) = CType((dr("BitWarning") = 1), Boolean)
+                        BitCrianca(aux) = (dr("BitCrianca") = 1)
+                        BitWarning(aux) = (dr("BitWarning") = 1)
 
 
                     Catch ex As Exception
@@ -226,9 +226,7 @@ Partial Public Class FormSolretor3Planeamento
 
         End Try
 
-        Dim tens As Integer
-
-        tens = 0
+        Dim atraso As Integer = 0
 
 
         If strNumero(0) <> "" Then
@@ -246,12 +244,11 @@ Partial Public Class FormSolretor3Planeamento
             lblDesenho1.Text = strCodDesenho(0)
 
 
-            Dim Lista3 As List(Of String) = New List(Of String)
-            Lista3 = CarregaTamanhosDesenho(strCodDesenho(0))
+            Dim listaTamanhos As List(Of String) = CarregaTamanhosDesenho(strCodDesenho(0))
 
             LimpaTamanhos(flpTamanhos1)
 
-            For Each tamanho As String In Lista3
+            For Each tamanho As String In listaTamanhos
                 Dim bar As New DevExpress.XtraEditors.ProgressBarControl
                 bar.Properties.ShowTitle = True
                 bar.Properties.PercentView = False
@@ -282,14 +279,12 @@ Partial Public Class FormSolretor3Planeamento
             AtualizaCoresTamanhoProximos(flpTamanhos1, strCodDesenho(0))
 
 
-            Dim dt_now As DateTime
-            dt_now = DateTime.Now
-            dt_now = dt_now.Add(tsTempoPrevisto)
+            Dim fimPrevisto As DateTime = DateTime.Now.Add(tsTempoPrevisto)
 
-            tens = DateDiff(DateInterval.Minute, dtmInicio(0), dt_now)
-            If tens > 1 Then
-                dtmInicio(0) = dt_now
-                dtmFim(0) = dtmFim(0).AddMinutes(tens)
+            atraso = DateDiff(DateInterval.Minute, dtmInicio(0), fimPrevisto)
+            If atraso > 1 Then
+                dtmInicio(0) = fimPrevisto
+                dtmFim(0) = dtmFim(0).AddMinutes(atraso)
                 lblHoraInicio1.BackColor = Color.Red
                 lblDataInicio1.BackColor = Color.Red
 
@@ -323,12 +318,11 @@ Partial Public Class FormSolretor3Planeamento
             lblDesenho2.Text = strCodDesenho(1)
 
 
-            Dim Lista3 As List(Of String) = New List(Of String)
-            Lista3 = CarregaTamanhosDesenho(strCodDesenho(1))
+            Dim listaTamanhos As List(Of String) = CarregaTamanhosDesenho(strCodDesenho(1))
 
             LimpaTamanhos(flpTamanhos2)
 
-            For Each tamanho As String In Lista3
+            For Each tamanho As String In listaTamanhos
                 Dim bar As New DevExpress.XtraEditors.ProgressBarControl
                 bar.Properties.ShowTitle = True
                 bar.Properties.PercentView = False
@@ -359,10 +353,10 @@ Partial Public Class FormSolretor3Planeamento
             AtualizaCoresTamanhoProximos(flpTamanhos2, strCodDesenho(1))
 
             Dim tempo_ant As DateTime = dtmFim(0)
-            tens = DateDiff(DateInterval.Minute, dtmInicio(1), tempo_ant)
-            If tens > 1 Then
-                dtmInicio(1) = dtmInicio(1).AddMinutes(tens)
-                dtmFim(1) = dtmFim(1).AddMinutes(tens)
+            atraso = DateDiff(DateInterval.Minute, dtmInicio(1), tempo_ant)
+            If atraso > 1 Then
+                dtmInicio(1) = dtmInicio(1).AddMinutes(atraso)
+                dtmFim(1) = dtmFim(1).AddMinutes(atraso)
                 lblHoraInicio2.BackColor = Color.Red
                 lblDataInicio2.BackColor = Color.Red
             Else
@@ -393,12 +387,11 @@ Partial Public Class FormSolretor3Planeamento
             lblDesenho3.Text = strCodDesenho(2)
 
 
-            Dim Lista3 As List(Of String) = New List(Of String)
-            Lista3 = CarregaTamanhosDesenho(strCodDesenho(2))
+            Dim listaTamanhos As List(Of String) = CarregaTamanhosDesenho(strCodDesenho(2))
 
             LimpaTamanhos(flpTamanhos3)
 
-            For Each tamanho As String In Lista3
+            For Each tamanho As String In listaTamanhos
                 Dim bar As New DevExpress.XtraEditors.ProgressBarControl
                 bar.Properties.ShowTitle = True
                 bar.Properties.PercentView = False
@@ -431,10 +424,10 @@ Partial Public Class FormSolretor3Planeamento
 
             Dim tempo_ant As DateTime = dtmFim(1)
 
-            tens = DateDiff(DateInterval.Minute, dtmInicio(2), tempo_ant)
-            If tens > 1 Then
-                dtmInicio(2) = dtmInicio(2).AddMinutes(tens)
-                dtmFim(2) = dtmFim(2).AddMinutes(tens)
+            atraso = DateDiff(DateInterval.Minute, dtmInicio(2), tempo_ant)
+            If atraso > 1 Then
+                dtmInicio(2) = dtmInicio(2).AddMinutes(atraso)
+                dtmFim(2) = dtmFim(2).AddMinutes(atraso)
                 lblHoraInicio3.BackColor = Color.Red
                 lblDataInicio3.BackColor = Color.Red
             Else
