@@ -42,15 +42,16 @@ Partial Public Class FormSolretor3Planeamento
             lblPercentagem.Text = ""
             lblDown.Text = ""
         ElseIf percentagem > 100 Then 'Fica vermelho
-            Dim aux = percentagem - 100
+            Dim excesso = percentagem - 100
             ' Over target, the top row shrinks so the coloured part covers 100/percentagem of the
-            ' scale. Example: 150 gives aux 50, aux1 = CInt(5000/150) = 33 and aux2 = 67.
-            Dim aux1 = CInt(100 * aux / percentagem)
-            Dim aux2 = 100 - aux1
-            tlp.RowStyles(0).Height = aux1
+            ' scale. Example: 150 gives excesso 50, alturaTopo = CInt(5000/150) = 33 and
+            ' alturaBarra = 67.
+            Dim alturaTopo = CInt(100 * excesso / percentagem)
+            Dim alturaBarra = 100 - alturaTopo
+            tlp.RowStyles(0).Height = alturaTopo
             tlp.RowStyles(1).Height = 120
             tlp.RowStyles(2).Height = 50
-            tlp.RowStyles(3).Height = aux2
+            tlp.RowStyles(3).Height = alturaBarra
             lblUp.BackColor = Color.White
             ' In PAUSA the bar and its counts turn orange whatever the percentage.
             If ESTADO = "PAUSA" Then

@@ -4,8 +4,8 @@ Partial Public Class FormSolretor3Planeamento
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Cleared only in the constructor when the server data is missing. Form1_Load then closes the
-    ''' form.
+    ''' Cleared only in the constructor when the server data is missing. FormSolretor3Planeamento_Load
+    ''' then closes the form.
     ''' </summary>
     Private loaded As Boolean = True
     Private fundo_semStock As Color = Color.Red
@@ -417,7 +417,7 @@ Partial Public Class FormSolretor3Planeamento
 
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormSolretor3Planeamento_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         If Not loaded Then Close() : Return
 

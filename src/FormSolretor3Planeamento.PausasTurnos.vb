@@ -154,34 +154,34 @@ Partial Public Class FormSolretor3Planeamento
         Try
             ' Walks each movement shift by shift from the one its set-up started in, deducting the
             ' overlap from the matching slot. inicioT is the shift start, fimT its last second and
-            ' rightNow the next shift start.
+            ' inicioTurnoSeguinte the next shift start.
             For Each objSetup As setup In setups
                 Dim inicioT As DateTime
                 Dim fimT As DateTime = DateTime.Now.AddDays(1)
-                Dim rightNow As DateTime
+                Dim inicioTurnoSeguinte As DateTime
                 Dim turno As String = String.Empty
                 If objSetup.inicio.Hour >= 6 And objSetup.inicio.Hour < 14 Then
                     turno = "1"
                     inicioT = CDate(objSetup.inicio.Date & " 06:00:00")
                     fimT = CDate(objSetup.inicio.Date & " 13:59:59")
-                    rightNow = CDate(objSetup.inicio.Date) & " 14:00:00"
+                    inicioTurnoSeguinte = CDate(objSetup.inicio.Date) & " 14:00:00"
                 ElseIf objSetup.inicio.Hour >= 14 And objSetup.inicio.Hour < 22 Then
                     turno = "2"
                     inicioT = CDate(objSetup.inicio.Date & " 14:00:00")
                     fimT = CDate(objSetup.inicio.Date & " 21:59:59")
-                    rightNow = CDate(objSetup.inicio.Date) & " 22:00:00"
+                    inicioTurnoSeguinte = CDate(objSetup.inicio.Date) & " 22:00:00"
                 Else
                     turno = "3"
                     If objSetup.inicio.Hour < 6 Then
                         inicioT = CDate(objSetup.inicio.Date.AddDays(-1) & " 22:00:00")
                         fimT = CDate(objSetup.inicio.Date & " 05:59:59")
-                        rightNow = CDate(objSetup.inicio.Date & " 06:00:00")
+                        inicioTurnoSeguinte = CDate(objSetup.inicio.Date & " 06:00:00")
 
 
                     Else
                         inicioT = CDate(objSetup.inicio.Date & " 22:00:00")
                         fimT = CDate(objSetup.inicio.Date.AddDays(1) & " 05:59:59")
-                        rightNow = CDate(objSetup.inicio.Date.AddDays(1) & " 06:00:00")
+                        inicioTurnoSeguinte = CDate(objSetup.inicio.Date.AddDays(1) & " 06:00:00")
 
                     End If
 
@@ -209,7 +209,7 @@ Partial Public Class FormSolretor3Planeamento
                     If objSetup.fim < fimT Then
                         tempFimT = objSetup.fim
                     Else
-                        tempFimT = rightNow
+                        tempFimT = inicioTurnoSeguinte
                     End If
 
                     minutosDedut = DateDiff(DateInterval.Minute, tempInicioT, tempFimT)
@@ -239,9 +239,9 @@ Partial Public Class FormSolretor3Planeamento
                         minutosRestantes = 0
                     End If
                     ' Moves to the next 8-hour shift, cycling 1 → 2 → 3 → 1.
-                    inicioT = rightNow
-                    fimT = rightNow.AddHours(8).AddSeconds(-1)
-                    rightNow = rightNow.AddHours(8)
+                    inicioT = inicioTurnoSeguinte
+                    fimT = inicioTurnoSeguinte.AddHours(8).AddSeconds(-1)
+                    inicioTurnoSeguinte = inicioTurnoSeguinte.AddHours(8)
                     If turno = "1" Then
                         turno = "2"
                     ElseIf turno = "2" Then
@@ -358,8 +358,7 @@ Partial Public Class FormSolretor3Planeamento
         TimerQtdWarning.Enabled = False
         ' An idMovimento of 0 means no running job, so blinking stops and the icon is hidden.
         If idMovimento <> 0 Then
-            Dim validou As Boolean = validaQtds()
-            If validou = True Then
+            If validaQtds() Then
                 ' TimerTickQtd makes the icon blink by toggling its visibility on every tick.
                 TimerTickQtd.Enabled = True
             Else
