@@ -66,9 +66,7 @@ Public Class Class_SolretorGlobais
         Dim nics() As Net.NetworkInformation.NetworkInterface = Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
         ' Uses whichever interface GetAllNetworkInterfaces lists first and throws if none exist.
         ' ToString gives hex digits without separators, e.g. "001122AABBCC".
-        Dim sMacAddress As String = nics(0).GetPhysicalAddress().ToString
-
-        Return sMacAddress
+        Return nics(0).GetPhysicalAddress().ToString
 
     End Function
 

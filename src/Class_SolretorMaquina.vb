@@ -38,13 +38,13 @@ Public Class Class_SolretorMaquina
 
     Function GetMaquinas() As List(Of Class_SolretorMaquina)
 
-        Dim lstBundles As New List(Of Class_SolretorMaquina)
+        Dim lstMaquinas As New List(Of Class_SolretorMaquina)
 
         ' Sorts by nomeMaquina with culture-sensitive String.CompareTo. An entry whose name is
         ' Nothing would throw NullReferenceException.
-        lstBundles.Sort(Function(x, y) x.nomeMaquina.CompareTo(y.nomeMaquina))
+        lstMaquinas.Sort(Function(x, y) x.nomeMaquina.CompareTo(y.nomeMaquina))
 
-        Return lstBundles
+        Return lstMaquinas
     End Function
 
 End Class

@@ -255,9 +255,8 @@ Public Class Obj_SolretorRegistry
     Public Sub Consulta(ByRef Chave As String, ByRef valor As String)
 
         ' Ler o valor da chave
-        Dim sValue As String = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CybeZo\Solretor3Eti\v3.0", Chave, valor)
         ' A DWORD such as PlnMaquinas comes back as its text, for example 4 becomes "4".
-        valor = sValue
+        valor = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CybeZo\Solretor3Eti\v3.0", Chave, valor)
 
     End Sub
 
